@@ -207,7 +207,7 @@ Public Class FileForm
                             If mysize.Width > 70 Then
                                 Dim splitat As Integer = mystring.Length
                                 top = top - 4
-                                While e.Graphics.MeasureString(index.title.Substring(1, splitat), mfnt).Width > 70
+                                While e.Graphics.MeasureString(index.title.Substring(0, splitat), mfnt).Width > 70
                                     splitat = index.title.Substring(0, splitat).LastIndexOf(" ")
                                 End While
                                 e.Graphics.DrawString(index.title.Substring(0, splitat), mfnt, brush8, left, top)
@@ -269,7 +269,7 @@ Public Class FileForm
                         Else
                             brush8 = New SolidBrush(Color.White)
                         End If
-                        e.Graphics.DrawString(file(startat + cnt).Substring(file(startat + cnt).LastIndexOf("\") + 1), mfnt, brush8, left, top + 55 + 25 * cnt)
+                        e.Graphics.DrawString(file(startat + cnt).Substring(file(startat + cnt).LastIndexOf(Path.DirectorySeparatorChar) + 1), mfnt, brush8, left, top + 55 + 25 * cnt)
                     Next
 
                     ' The down arrow is hidden once the last row is in view; ButtonsUp_Tick uses
@@ -365,7 +365,7 @@ Public Class FileForm
                                 test.Play() ' And play the sound
                             ElseIf file(selected).ToLower.EndsWith(".wma") Then ' If it is a wma file
                                 Dim proc As New createprocess         ' start up the owner app if allowed
-                                If MsgBox("Do you want to test " & file(selected).Substring(file(selected).LastIndexOf("\") + 1) & " in Windows Media Player? (if yes you will need to close Windows Media Player to get back to this screen.)", vbYesNo) = vbYes Then
+                                If MsgBox("Do you want to test " & file(selected).Substring(file(selected).LastIndexOf(Path.DirectorySeparatorChar) + 1) & " in Windows Media Player? (if yes you will need to close Windows Media Player to get back to this screen.)", vbYesNo) = vbYes Then
                                     proc.runwithparam("wmplayer.exe", file(selected))
                                     System.Windows.Forms.Application.DoEvents()
                                 End If
@@ -676,8 +676,8 @@ Public Class FileForm
                 pbup.Visible = False
                 If mode = modes.fileselection Then
                     ' Searches every directory from the root, which can take a while; this is why
-                    ' the wait cursor is shown.
-                    populatefilelist("\")
+                    ' the wait cursor is shown. DEVICE_ROOT can point it at another folder.
+                    populatefilelist(If(Environment.GetEnvironmentVariable("DEVICE_ROOT"), "\"))
                 Else
                     extlist = "Choose files to list"
                     populateexts()
@@ -784,8 +784,8 @@ Public Class FileForm
         ' The left half steps down and the right half steps up. Volume moves in steps of 10. No
         ' value is stepped down from a box reading exactly "0", and only volume stops at exactly
         ' "100".
-        If mousex < pbupdown.Left + pbupdown.Width / 2 And tbupdown.Text <> "0" Then
-            tbupdown.Text = (CDbl(tbupdown.Text) - factor).ToString
+        If mousex < pbupdown.Left + pbupdown.Width / 2 Then
+            If tbupdown.Text <> "0" Then tbupdown.Text = (CDbl(tbupdown.Text) - factor).ToString
         Else
             If tbupdown.Text <> "100" Or mode <> modes.volumeentry Then tbupdown.Text = (CDbl(tbupdown.Text) + factor).ToString
         End If
