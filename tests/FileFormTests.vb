@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports Microsoft.Win32
-Imports Xunit
-
 Public Class FileFormTests
 
     ' Each test starts from a registry with no alerts saved
@@ -53,15 +48,14 @@ Public Class FileFormTests
     End Sub
 
     ' A folder that stands in for the device's storage, searched by the file list
-    Shared Function devicefolder(ByVal ParamArray names() As String) As String
+    Shared Sub devicefolder(ByVal ParamArray names() As String)
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         For Each name As String In names
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Alarm1.wav"), Path.Combine(folder, name))
         Next
         Environment.SetEnvironmentVariable("DEVICE_ROOT", folder)
-        Return folder
-    End Function
+    End Sub
 
     <Fact>
     Sub start_shows_the_nine_titles_and_defaults()
@@ -219,7 +213,7 @@ Public Class FileFormTests
 
     <Fact>
     Sub chosen_file_is_stored()
-        Dim folder As String = devicefolder("a.wav", "b.wav", "c.wav")
+        devicefolder("a.wav", "b.wav", "c.wav")
         Dim form As FileForm = newform()
         gotofileentry(form, 3)
         tap(form.Pbtext, 200, 20)
@@ -253,7 +247,7 @@ Public Class FileFormTests
 
     <Fact>
     Sub type_chooser_relists()
-        Dim folder As String = devicefolder("a.wav", "b.wav", "run.exe", "setup.exe")
+        devicefolder("a.wav", "b.wav", "run.exe", "setup.exe")
         Dim form As FileForm = newform()
         gotofileentry(form, 1)
         tap(form.Pbtext, 200, 20)
