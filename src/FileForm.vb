@@ -112,15 +112,15 @@ Public Class FileForm
     End Sub
     ''' <summary>
     ''' Recurses depth-first through every subdirectory of startdir, appending each pattern's
-    ''' matches at index maxfile in file.
+    ''' matches after index maxfile in file.
     ''' </summary>
     Function populatefilelist(ByVal startdir As String)
         Dim subdirs() As String = Directory.GetDirectories(startdir)   ' Search any directores in this dir 
         For Each myext As String In exts                               ' For each of the wanted extensions
             Dim dirs() As String = Directory.GetFiles(startdir, myext) ' Get the files matching 
             If dirs.GetUpperBound(0) > -1 Then                         ' If we found some files
-                dirs.CopyTo(file, maxfile)                             ' Add them to the end of the out list 
-                maxfile = maxfile + dirs.GetUpperBound(0)              ' Work out the new length
+                dirs.CopyTo(file, maxfile + 1)                         ' Add them to the end of the out list 
+                maxfile = maxfile + dirs.Length                        ' Work out the new last index
             End If
         Next
         For Each mydir As String In subdirs
@@ -187,6 +187,7 @@ Public Class FileForm
                         ' PictureBox1_Click maps taps back with the same numbers.
                         top = 105 + lastrow * 40            ' Calculate top and left position of box
                         left = 12 + lastcol * 78
+                        brush8.Dispose()
                         If lastcol + lastrow * 3 = selectedmenu Then    ' If current item selected setup brush properly
                             brush8 = New SolidBrush(Color.Yellow)
                             left = left + 3             ' Move text in slightly based on size onf the button bitmap
@@ -216,6 +217,10 @@ Public Class FileForm
                             End If
                         End If
                         e.Graphics.DrawString(mystring, mfnt, brush8, left, top)
+                        If mfnt.Size = 8 Then               ' Back to the normal size for the next title
+                            mfnt.Dispose()
+                            mfnt = New Font("Tahoma", 10.75, FontStyle.Bold)
+                        End If
                         lastcol = lastcol + 1
                         If lastcol = 3 Then
                             lastrow = lastrow + 1
@@ -258,12 +263,13 @@ Public Class FileForm
                     e.Graphics.DrawString(extlist, mfnt, brush8, left, top)
 
                     If maxfile < 2 Then
-                        numofrows = maxfile - 1
+                        numofrows = maxfile
                     End If
                     Dim cnt As Integer
                     ' Row cnt is drawn at y 115 + 25 * cnt. The click hit test and the invalidate
                     ' rectangles use the same origin and pitch, so change them together.
                     For cnt = 0 To numofrows
+                        brush8.Dispose()
                         If cnt + startat = selected Then
                             brush8 = New SolidBrush(Color.Yellow)
                         Else
@@ -281,6 +287,8 @@ Public Class FileForm
                     End If
 
             End Select
+            mfnt.Dispose()
+            brush8.Dispose()
         End If
     End Sub
 
@@ -328,7 +336,7 @@ Public Class FileForm
             Case modes.menu
                 If mousey > 105 And mousex > 12 Then   ' If in main window in most appropriate box show info screen
                     If selectedmenu > -1 Then
-                        pbcurrent.Invalidate(New Rectangle(8 + selectedmenu Mod 3 * 78, Int(selectedmenu / 3) * 40 + 103, pbbutdn.Image.Width, pbbutdn.Image.Height))
+                        pbcurrent.Invalidate(New Rectangle(8 + (selectedmenu Mod 3) * 78, Int(selectedmenu / 3) * 40 + 103, pbbutdn.Image.Width, pbbutdn.Image.Height))
                     End If
                     ' Inverts the grid used by the menu paint code. A tap at (100, 150) gives
                     ' column Int(88 / 78) = 1 and row Int(45 / 40) = 1, so item 1 + 1 * 3 = 4,
@@ -339,7 +347,7 @@ Public Class FileForm
                     End If
 
                     If selectedmenu > -1 Then
-                        pbcurrent.Invalidate(New Rectangle(8 + selectedmenu Mod 3 * 78, Int(selectedmenu / 3) * 40 + 103, pbbutdn.Image.Width, pbbutdn.Image.Height))
+                        pbcurrent.Invalidate(New Rectangle(8 + (selectedmenu Mod 3) * 78, Int(selectedmenu / 3) * 40 + 103, pbbutdn.Image.Width, pbbutdn.Image.Height))
                         ' 1 is modes.info, so choosing any item always opens its info screen
                         ' first.
                         mode = 1 ' next setting to adjust
@@ -351,7 +359,7 @@ Public Class FileForm
                 ' Only offsets 1 to 22 within each 25-pixel row count as a hit, so taps on the gap
                 ' between rows select nothing.
                 If mousey > (114) And mousey < (114 + 101) And (mousey - 115) Mod 25 > 0 And (mousey - 115) Mod 25 < 23 Then
-                    selected = (mousey - 115) / 25 + startat         ' this is the file chosen with offset maxfile
+                    selected = Int((mousey - 115) / 25) + startat         ' this is the file chosen with offset maxfile
                     ' Rejects rows past the last entry or below the three visible rows.
                     If selected > maxfile Or selected > startat + 2 Then
                         selected = -1
@@ -413,13 +421,13 @@ Public Class FileForm
                 If (temp Is pbtick Or temp Is Pbtick2) And selected > -1 Then           ' If you click on a type then populate the filelist
                     extlist = file(selected)
                     Dim myexts As Integer = (file(selected).LastIndexOf("(") + 1)
-                    exts = file(selected).Substring(myexts, file(selected).LastIndexOf(")") - myexts).Split(",")       ' Get the extensions list
+                    exts = file(selected).Substring(myexts, file(selected).LastIndexOf(")") - myexts).Replace(", ", ",").Split(",")       ' Get the extensions list
                 End If
                 mode = modes.fileselection
 
                 preparemode()
-                ' The heading is replaced when the search left maxfile at 0.
-                If maxfile = 0 Then
+                ' The heading is replaced when the search found nothing.
+                If maxfile = -1 Then
                     extlist = "No Files Found"
                 End If
                 drawscreen = True
@@ -668,9 +676,9 @@ Public Class FileForm
                 pbcurrent = PBFile
                 panelcurrent = PanelFileList
                 PBFile.Invalidate()
-                ' List state is reset before either list is built; selected -1 means nothing is
-                ' chosen.
-                maxfile = 0
+                ' List state is reset before either list is built; maxfile -1 means an empty
+                ' list and selected -1 means nothing is chosen.
+                maxfile = -1
                 startat = 0                 ' Store the go no the first page 
                 selected = -1
                 pbup.Visible = False
@@ -720,6 +728,7 @@ Public Class FileForm
                 .SetValue("u", sadata(n).usevol)
                 .SetValue("v", sadata(n).volume)
                 .SetValue("rg", sadata(n).repeating)
+                .Close()
             End With
         Catch ex As Exception
             MsgBox("Failed to write to registry")
@@ -747,6 +756,7 @@ Public Class FileForm
                 sadata(cnt).usevol = regreader.GetValue("u")
                 sadata(cnt).volume = regreader.GetValue("v")
                 sadata(cnt).repeating = regreader.GetValue("rg")
+                regreader.Close()
             Catch ex As Exception
                 firsttime = True                  ' If you fail set up as initial load
                 sadata(cnt).mode = 1    ' Play the file the default

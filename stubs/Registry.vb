@@ -30,5 +30,9 @@ Namespace OpenNETCF.Win32
         Public Function GetValue(ByVal name As String) As Object
             Return mykey.GetValue(name)
         End Function
+
+        Public Sub Close()
+            mykey.Close()
+        End Sub
     End Class
 End Namespace

@@ -190,7 +190,7 @@ Public Class FileFormTests
 
     <Fact>
     Sub file_list_scrolls_by_one_row()
-        devicefolder("a.wav", "b.wav", "c.wav", "d.wav", "e.wav", "notes.txt")
+        devicefolder("a.wav", "b.wav", "c.wav", "d.wma", "e.mp3", "notes.txt")
         Dim form As FileForm = newform()
         gotofileentry(form, 1)
         tap(form.Pbtext, 100, 20)              ' left of the ?: nothing
@@ -198,7 +198,7 @@ Public Class FileFormTests
         tap(form.Pbtext, 200, 20)
         Assert.True(form.PanelFileList.Visible)
         Dim names() As String = CType(field(form, "file"), String()).Take(5).Select(Function(f) Path.GetFileName(f)).ToArray()
-        Assert.Equal({"a.wav", "b.wav", "c.wav", "d.wav", "e.wav"}, names.OrderBy(Function(f) f))
+        Assert.Equal({"a.wav", "b.wav", "c.wav", "d.wma", "e.mp3"}, names.OrderBy(Function(f) f))
         Assert.Equal(4, field(form, "maxfile"))
         tap(form.pbdown)
         tap(form.pbdown)
@@ -218,6 +218,8 @@ Public Class FileFormTests
         gotofileentry(form, 3)
         tap(form.Pbtext, 200, 20)
         tap(form.PBFile, 20, 115 + 25 + 5)     ' second row
+        tap(form.PBFile, 20, 115 + 25 + 18)    ' its lower part
+        Assert.Equal(1, field(form, "selected"))
         Dim chosen As String = CType(field(form, "file"), String())(1)
         tap(form.pbtick)
         Assert.Equal(chosen, saved(3, "f"))
@@ -259,6 +261,21 @@ Public Class FileFormTests
         Dim names() As String = CType(field(form, "file"), String()).Take(2).Select(Function(f) Path.GetFileName(f)).ToArray()
         Assert.Equal({"run.exe", "setup.exe"}, names.OrderBy(Function(f) f))
         Assert.Equal("Programs (*.exe)", field(form, "extlist"))
+        Dim shot As New Bitmap(240, 297)       ' both rows are drawn
+        form.PBFile.DrawToBitmap(shot, New Rectangle(0, 0, 240, 297))
+        Dim white As Integer = 0
+        For x As Integer = 30 To 200
+            For y As Integer = 140 To 160
+                If shot.GetPixel(x, y).B > 240 Then white = white + 1
+            Next
+        Next
+        Assert.True(white > 20)
+
+        devicefolder("a.wav", "b.wma")
+        tap(form.PBFile, 40, 65)
+        tap(form.PBFile, 20, 115 + 5)          ' Audio, whose patterns follow ", "
+        tap(form.pbtick)
+        Assert.Equal(1, field(form, "maxfile"))
 
         devicefolder("a.wav")
         tap(form.PBFile, 40, 65)
