@@ -47,6 +47,19 @@ Public Class FileFormTests
         Next
     End Sub
 
+    ' How many white pixels the control draws in area
+    Shared Function whites(ByVal ctl As Control, ByVal area As Rectangle) As Integer
+        Dim shot As New Bitmap(ctl.Width, ctl.Height)
+        ctl.DrawToBitmap(shot, New Rectangle(0, 0, ctl.Width, ctl.Height))
+        Dim white As Integer = 0
+        For x As Integer = area.Left To area.Right
+            For y As Integer = area.Top To area.Bottom
+                If shot.GetPixel(x, y).B > 240 Then white = white + 1
+            Next
+        Next
+        Return white
+    End Function
+
     ' A folder that stands in for the device's storage, searched by the file list
     Shared Sub devicefolder(ByVal ParamArray names() As String)
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -61,16 +74,8 @@ Public Class FileFormTests
     Sub start_shows_the_nine_titles_and_defaults()
         Dim form As FileForm = newform()
         Assert.True(form.PanelMainMenu.Visible)
-        Dim shot As New Bitmap(320, 297)
-        form.PBMenu.DrawToBitmap(shot, New Rectangle(0, 0, 320, 297))
         For n As Integer = 0 To 8              ' something white is drawn in each cell
-            Dim white As Integer = 0
-            For x As Integer = 12 + (n Mod 3) * 78 To 12 + (n Mod 3) * 78 + 70
-                For y As Integer = 101 + (n \ 3) * 40 To 101 + (n \ 3) * 40 + 36
-                    If shot.GetPixel(x, y).B > 240 Then white = white + 1
-                Next
-            Next
-            Assert.True(white > 20, "cell " & n)
+            Assert.True(whites(form.PBMenu, New Rectangle(12 + (n Mod 3) * 78, 101 + (n \ 3) * 40, 70, 36)) > 20, "cell " & n)
         Next
         Dim sadata() As FileForm.sa = field(form, "sadata")
         Assert.Equal(0, sadata(0).repeating)
@@ -261,15 +266,7 @@ Public Class FileFormTests
         Dim names() As String = CType(field(form, "file"), String()).Take(2).Select(Function(f) Path.GetFileName(f)).ToArray()
         Assert.Equal({"run.exe", "setup.exe"}, names.OrderBy(Function(f) f))
         Assert.Equal("Programs (*.exe)", field(form, "extlist"))
-        Dim shot As New Bitmap(240, 297)       ' both rows are drawn
-        form.PBFile.DrawToBitmap(shot, New Rectangle(0, 0, 240, 297))
-        Dim white As Integer = 0
-        For x As Integer = 30 To 200
-            For y As Integer = 140 To 160
-                If shot.GetPixel(x, y).B > 240 Then white = white + 1
-            Next
-        Next
-        Assert.True(white > 20)
+        Assert.True(whites(form.PBFile, New Rectangle(30, 140, 170, 20)) > 20)   ' both rows are drawn
 
         devicefolder("a.wav", "b.wma")
         tap(form.PBFile, 40, 65)
