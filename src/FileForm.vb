@@ -348,9 +348,7 @@ Public Class FileForm
 
                     If selectedmenu > -1 Then
                         pbcurrent.Invalidate(New Rectangle(8 + (selectedmenu Mod 3) * 78, Int(selectedmenu / 3) * 40 + 103, pbbutdn.Image.Width, pbbutdn.Image.Height))
-                        ' 1 is modes.info, so choosing any item always opens its info screen
-                        ' first.
-                        mode = 1 ' next setting to adjust
+                        mode = modes.info ' next setting to adjust
                         preparemode()
                     End If
                 End If
