@@ -117,10 +117,10 @@ Public Class FileForm
     Function populatefilelist(ByVal startdir As String)
         Dim subdirs() As String = Directory.GetDirectories(startdir)   ' Search any directores in this dir 
         For Each myext As String In exts                               ' For each of the wanted extensions
-            Dim dirs() As String = Directory.GetFiles(startdir, myext) ' Get the files matching 
-            If dirs.GetUpperBound(0) > -1 Then                         ' If we found some files
-                dirs.CopyTo(file, maxfile + 1)                         ' Add them to the end of the out list 
-                maxfile = maxfile + dirs.Length                        ' Work out the new last index
+            Dim foundfiles() As String = Directory.GetFiles(startdir, myext) ' Get the files matching 
+            If foundfiles.GetUpperBound(0) > -1 Then                   ' If we found some files
+                foundfiles.CopyTo(file, maxfile + 1)                   ' Add them to the end of the out list 
+                maxfile = maxfile + foundfiles.Length                  ' Work out the new last index
             End If
         Next
         For Each mydir As String In subdirs
@@ -181,7 +181,7 @@ Public Class FileForm
                     Dim lastcol As Integer = 0      ' Keep track of number across and down for buttons
                     Dim lastrow As Integer = 0
 
-                    For Each index As mymenuitem In mymenu  ' For each menu item in array to display
+                    For Each item As mymenuitem In mymenu  ' For each menu item in array to display
                         ' Items sit in a three-column grid of 78 by 40 pixel cells starting at
                         ' (12, 105). Item 4 is column 1, row 1, so it is drawn at (90, 145).
                         ' PictureBox1_Click maps taps back with the same numbers.
@@ -196,23 +196,23 @@ Public Class FileForm
                         Else
                             brush8 = New SolidBrush(Color.White)
                         End If
-                        mysize = e.Graphics.MeasureString(index.title, mfnt)    ' Is the string too long
-                        mystring = index.title
+                        mysize = e.Graphics.MeasureString(item.title, mfnt)    ' Is the string too long
+                        mystring = item.title
                         ' Titles wider than 75 pixels are redrawn at 8pt. If a title is still
                         ' wider than 70 pixels, it is split at a space into two lines, with the
                         ' first line moved up 4 pixels.
                         If mysize.Width > 75 Then
                             mfnt.Dispose()
                             mfnt = New Font("Tahoma", 8, FontStyle.Bold)
-                            mysize = e.Graphics.MeasureString(index.title, mfnt)
+                            mysize = e.Graphics.MeasureString(item.title, mfnt)
                             If mysize.Width > 70 Then
                                 Dim splitat As Integer = mystring.Length
                                 top = top - 4
-                                While e.Graphics.MeasureString(index.title.Substring(0, splitat), mfnt).Width > 70
-                                    splitat = index.title.Substring(0, splitat).LastIndexOf(" ")
+                                While e.Graphics.MeasureString(item.title.Substring(0, splitat), mfnt).Width > 70
+                                    splitat = item.title.Substring(0, splitat).LastIndexOf(" ")
                                 End While
-                                e.Graphics.DrawString(index.title.Substring(0, splitat), mfnt, brush8, left, top)
-                                mystring = index.title.Substring(splitat + 1)
+                                e.Graphics.DrawString(item.title.Substring(0, splitat), mfnt, brush8, left, top)
+                                mystring = item.title.Substring(splitat + 1)
                                 top = top + mysize.Height - 2
                             End If
                         End If
@@ -418,8 +418,8 @@ Public Class FileForm
                 ' gives {"*.exe"}.
                 If (temp Is pbtick Or temp Is Pbtick2) And selected > -1 Then           ' If you click on a type then populate the filelist
                     extlist = file(selected)
-                    Dim myexts As Integer = (file(selected).LastIndexOf("(") + 1)
-                    exts = file(selected).Substring(myexts, file(selected).LastIndexOf(")") - myexts).Replace(", ", ",").Split(",")       ' Get the extensions list
+                    Dim extstart As Integer = (file(selected).LastIndexOf("(") + 1)
+                    exts = file(selected).Substring(extstart, file(selected).LastIndexOf(")") - extstart).Replace(", ", ",").Split(",")       ' Get the extensions list
                 End If
                 mode = modes.fileselection
 
@@ -524,7 +524,7 @@ Public Class FileForm
     ''' restored on exit, so a caller that switched painting off keeps it off.
     ''' </summary>
     Public Function preparemode()
-        Dim updated As Boolean = drawscreen
+        Dim olddrawscreen As Boolean = drawscreen
         Dim oldcursor As System.Windows.Forms.Cursor = System.Windows.Forms.Cursor.Current
         drawscreen = False
         SIP.Visible = False
@@ -696,7 +696,7 @@ Public Class FileForm
         panelcurrent.Left = 0
         panelcurrent.Top = 0
         panelcurrent.Visible = True
-        drawscreen = updated
+        drawscreen = olddrawscreen
         Me.Invalidate()
         System.Windows.Forms.Cursor.Current = oldcursor
     End Function
