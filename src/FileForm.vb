@@ -166,17 +166,17 @@ Public Class FileForm
         If drawscreen Then                      ' Unless told not to draw
             Dim mypos As RectangleF
             Dim mfnt As New Font("Tahoma", 10.75, FontStyle.Bold)
-            Dim brush8 As SolidBrush = New SolidBrush(Color.White)
+            Dim mybrush As SolidBrush = New SolidBrush(Color.White)
             Select Case mode
 
                 Case modes.menu : Dim mystring As String
                     Dim mysize As SizeF
                     Dim left As Integer = 30
                     Dim top As Integer = 49
-                    e.Graphics.DrawString("Choose the type of alert to", mfnt, brush8, left, top)
+                    e.Graphics.DrawString("Choose the type of alert to", mfnt, mybrush, left, top)
                     mysize = e.Graphics.MeasureString("Choose the type of alert to", mfnt)
                     top = 50 + mysize.Height
-                    e.Graphics.DrawString("adjust the settings for:", mfnt, brush8, left, top)
+                    e.Graphics.DrawString("adjust the settings for:", mfnt, mybrush, left, top)
 
                     Dim lastcol As Integer = 0      ' Keep track of number across and down for buttons
                     Dim lastrow As Integer = 0
@@ -187,14 +187,14 @@ Public Class FileForm
                         ' PictureBox1_Click maps taps back with the same numbers.
                         top = 105 + lastrow * 40            ' Calculate top and left position of box
                         left = 12 + lastcol * 78
-                        brush8.Dispose()
+                        mybrush.Dispose()
                         If lastcol + lastrow * 3 = selectedmenu Then    ' If current item selected setup brush properly
-                            brush8 = New SolidBrush(Color.Yellow)
+                            mybrush = New SolidBrush(Color.Yellow)
                             left = left + 3             ' Move text in slightly based on size onf the button bitmap
                             top = top + 2
                             e.Graphics.DrawImage(pbbutdn.Image, left - 7, top - 8)  ' Draw the selected button bitmap
                         Else
-                            brush8 = New SolidBrush(Color.White)
+                            mybrush = New SolidBrush(Color.White)
                         End If
                         mysize = e.Graphics.MeasureString(item.title, mfnt)    ' Is the string too long
                         mystring = item.title
@@ -211,12 +211,12 @@ Public Class FileForm
                                 While e.Graphics.MeasureString(item.title.Substring(0, splitat), mfnt).Width > 70
                                     splitat = item.title.Substring(0, splitat).LastIndexOf(" ")
                                 End While
-                                e.Graphics.DrawString(item.title.Substring(0, splitat), mfnt, brush8, left, top)
+                                e.Graphics.DrawString(item.title.Substring(0, splitat), mfnt, mybrush, left, top)
                                 mystring = item.title.Substring(splitat + 1)
                                 top = top + mysize.Height - 2
                             End If
                         End If
-                        e.Graphics.DrawString(mystring, mfnt, brush8, left, top)
+                        e.Graphics.DrawString(mystring, mfnt, mybrush, left, top)
                         If mfnt.Size = 8 Then               ' Back to the normal size for the next title
                             mfnt.Dispose()
                             mfnt = New Font("Tahoma", 10.75, FontStyle.Bold)
@@ -231,9 +231,9 @@ Public Class FileForm
                     mfnt = New Font("Tahoma", 7, FontStyle.Regular)
                     left = 30
                     top = 230
-                    e.Graphics.DrawString("SuperAlert PE (Phone Edition) Settings Wizard", mfnt, brush8, left, top)
+                    e.Graphics.DrawString("SuperAlert PE (Phone Edition) Settings Wizard", mfnt, mybrush, left, top)
                     top = 245
-                    e.Graphics.DrawString("    (c)2004 BrariTo Associates Ltd.", mfnt, brush8, left, top)
+                    e.Graphics.DrawString("    (c)2004 BrariTo Associates Ltd.", mfnt, mybrush, left, top)
 
                 Case modes.info, modes.systemrepeatyesno, modes.additionalyesno, modes.fileblurb, modes.fileblurb2, modes.fileentry, modes.volumeyesno, modes.volumeentry, modes.delay, modes.play, modes.repeat, modes.interval, modes.patternescalate, modes.patterndiminish, modes.thankyou
                     Dim left As Integer = 30
@@ -252,15 +252,15 @@ Public Class FileForm
 
                     mfnt.Dispose()
                     mfnt = New Font("Tahoma", 12, FontStyle.Bold)
-                    e.Graphics.DrawString(mymenu(selectedmenu).title, mfnt, brush8, left, top)
+                    e.Graphics.DrawString(mymenu(selectedmenu).title, mfnt, mybrush, left, top)
                     mfnt.Dispose()
                     mfnt = New Font("Tahoma", 8, FontStyle.Regular)
-                    e.Graphics.DrawString(mytext, mfnt, brush8, mypos)
+                    e.Graphics.DrawString(mytext, mfnt, mybrush, mypos)
 
                 Case modes.fileselection, modes.typeselection     ' Select the type of file to list
                     Dim left As Integer = 30
                     Dim top As Integer = 60
-                    e.Graphics.DrawString(extlist, mfnt, brush8, left, top)
+                    e.Graphics.DrawString(extlist, mfnt, mybrush, left, top)
 
                     If maxfile < 2 Then
                         numofrows = maxfile
@@ -269,13 +269,13 @@ Public Class FileForm
                     ' Row cnt is drawn at y 115 + 25 * cnt. The click hit test and the invalidate
                     ' rectangles use the same origin and pitch, so change them together.
                     For cnt = 0 To numofrows
-                        brush8.Dispose()
+                        mybrush.Dispose()
                         If cnt + startat = selected Then
-                            brush8 = New SolidBrush(Color.Yellow)
+                            mybrush = New SolidBrush(Color.Yellow)
                         Else
-                            brush8 = New SolidBrush(Color.White)
+                            mybrush = New SolidBrush(Color.White)
                         End If
-                        e.Graphics.DrawString(file(startat + cnt).Substring(file(startat + cnt).LastIndexOf(Path.DirectorySeparatorChar) + 1), mfnt, brush8, left, top + 55 + 25 * cnt)
+                        e.Graphics.DrawString(file(startat + cnt).Substring(file(startat + cnt).LastIndexOf(Path.DirectorySeparatorChar) + 1), mfnt, mybrush, left, top + 55 + 25 * cnt)
                     Next
 
                     ' The down arrow is hidden once the last row is in view; ButtonsUp_Tick uses
@@ -288,7 +288,7 @@ Public Class FileForm
 
             End Select
             mfnt.Dispose()
-            brush8.Dispose()
+            mybrush.Dispose()
         End If
     End Sub
 
